@@ -19,6 +19,7 @@ stop() {
   pg_ctlcluster 15 main stop 2>/dev/null || true
 }
 trap stop EXIT
+trap 'exit 130' INT TERM
 
 echo "listen_addresses = '127.0.0.1'" > /etc/postgresql/15/main/conf.d/listen.conf
 pg_ctlcluster 15 main stop 2>/dev/null || true
