@@ -47,7 +47,7 @@ Public Class MicroscopyResultEntryTests
         Assert.Contains("Login.aspx", b.Driver.Url)
         b.Driver.FindElement(By.CssSelector("input[value='U1']")).Click()
         b.Driver.FindElement(By.Id("btnSignIn")).Click()
-        b.WaitFor(Function() b.Driver.Url.Contains("MicroscopyResultEntry.aspx"))
+        b.WaitFor(Function() b.Driver.FindElements(By.Id("DivPatientNo")).Count > 0)
         Assert.Equal("P1001", b.Find("DivPatientNo").Text)
     End Sub
 
