@@ -22,7 +22,7 @@ trap stop EXIT
 trap 'exit 130' INT TERM
 
 echo "listen_addresses = '127.0.0.1'" > /etc/postgresql/15/main/conf.d/listen.conf
-pg_ctlcluster 15 main stop 2>/dev/null || true
+pg_ctlcluster 15 main stop >/dev/null 2>&1 || true
 pg_ctlcluster 15 main start
 runuser -u postgres -- psql -q -v ON_ERROR_STOP=1 <<SQL
 drop database if exists microscopy;
