@@ -4,7 +4,7 @@ Imports Xunit
 ''' <summary>Each job of the microscopy result entry screen, then the rules and error paths it rests on.
 ''' Demo data (stubs/demo.sql): U1 has all four rights, U2 none, U3 may change the technician only, U4 is of
 ''' another lab; bill 1 has no result, 2 a saved one with antibiotics, 3 a verified one, 4 a blocked one,
-''' 5 a hidden one, 6 no result and is the only one these tests save.</summary>
+''' 5 a hidden one, 6 and 7 no result and are the only ones these tests save.</summary>
 Public Class MicroscopyResultEntryTests
     Implements IClassFixture(Of Browser)
 
@@ -227,23 +227,34 @@ Public Class MicroscopyResultEntryTests
 
     <Fact>
     Public Sub Job11_LookupsFillTheirCodesAndPickersWriteTheFormatsTheServerReads()
-        b.Open("U1", "1", "UC")
+        b.Open("U1", "7", "UC")
         b.Pick("txtlabtech", "celine", "Celine Mathew")
         Assert.Equal("LT3", b.Value("hidlabtechcode"))
         b.Pick("txtspecname", "pus", "Pus swab")
         Assert.Equal("SP4", b.Value("hidspeccode"))
 
-        Dim day As By = By.CssSelector(".xdsoft_datetimepicker .xdsoft_date:not(.xdsoft_other_month)")
-        Dim pickFirstDay As Func(Of Boolean) = Function()
-                                                   b.Driver.FindElements(day).First(Function(e) e.Displayed).Click()
-                                                   Return True
-                                               End Function
+        Dim picked As String = Nothing
+        Dim pick As Func(Of String, Func(Of Boolean)) = Function(css) Function()
+                                                                          Dim shown As IWebElement = b.Driver.FindElements(By.CssSelector(".xdsoft_datetimepicker " & css)).Last(Function(e) e.Displayed)
+                                                                          picked = shown.Text
+                                                                          shown.Click()
+                                                                          Return True
+                                                                      End Function
+        Const day As String = ".xdsoft_date:not(.xdsoft_other_month)[data-date='1']"
         b.Find("txtCdaterec").Click()
-        b.WaitFor(pickFirstDay)
-        Assert.Matches("^01/\d\d/\d{4} \d\d:\d\d (AM|PM)$", b.Value("txtCdaterec"))
+        b.WaitFor(pick(day))
+        b.WaitFor(pick(".xdsoft_time"))
+        b.Find("txtsite").Click()
+        Dim clinical As String = b.Value("txtCdaterec")
+        Assert.Matches("^01/\d\d/\d{4} " & picked & "$", clinical)
         b.Find("txtPDaterec").Click()
-        b.WaitFor(pickFirstDay)
+        b.WaitFor(pick(day))
         Assert.Matches("^01/\d\d/\d{4}$", b.Value("txtPDaterec"))
+
+        b.Postback("btnSave")
+        Assert.Equal("Data saved successfully", b.Message())
+        b.Open("U1", "7", "UC")
+        Assert.Equal(clinical, b.Value("txtCdaterec"))
     End Sub
 
     <Fact>
