@@ -58,7 +58,7 @@ create table bill (
     bm_no varchar(20) not null,
     bmd_date timestamp not null,
     pt_no varchar(20) not null references patient,
-    bmc_ipop char(1) not null, -- I or O
+    bmc_ipop char(1), -- I, O or none
     doc_name varchar(100),
     ho_code varchar(10) not null
 );

@@ -52,7 +52,7 @@ Partial Class LabResult_MicroscopyResultEntry
             End If
 
             txtdateofcollection.Value = System.DateTime.Now.Date.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
-            txtCdaterec.Value = System.DateTime.Now.Date.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
+            txtCdaterec.Value = System.DateTime.Now.Date.ToString("dd/MM/yyyy hh:mm tt", System.Globalization.CultureInfo.InvariantCulture)
             txtPDaterec.Value = System.DateTime.Now.Date.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
 
             LoadPatientInfo()
@@ -181,7 +181,7 @@ Partial Class LabResult_MicroscopyResultEntry
                 P_name = IIf(Not IsDBNull(dtma.Rows(0).Item("SAC_ALIAS")), dtma.Rows(0).Item("SAC_ALIAS").ToString.Trim & ".", "") & " " & IIf(Not IsDBNull(dtma.Rows(0).Item("PTC_NAME")), dtma.Rows(0).Item("PTC_NAME").ToString.Trim, "")
 
 
-                If Not IsNothing(dtma.Rows(0).Item("BMC_IPOP")) AndAlso dtma.Rows(0).Item("BMC_IPOP").Trim.Length > 0 Then
+                If Not IsDBNull(dtma.Rows(0).Item("BMC_IPOP")) AndAlso dtma.Rows(0).Item("BMC_IPOP").Trim.Length > 0 Then
                     Select Case dtma.Rows(0).Item("BMC_IPOP").Trim
 
                         Case "I"

@@ -37,7 +37,8 @@ insert into bill values
     ('4', 'OP/1003', current_date, 'P1004', 'O', 'Dr. Menon', 'H1'),   -- result blocked from printing
     ('5', 'IP/2002', current_date, 'P1005', 'I', 'Dr. Thomas', 'H1'),  -- hidden result
     ('6', 'OP/1004', current_date, 'P1006', 'O', 'Dr. Menon', 'H1'),   -- OP, no result yet
-    ('7', 'OP/1005', current_date, 'P1001', 'O', 'Dr. Thomas', 'H1');  -- OP, no result yet
+    ('7', 'OP/1005', current_date, 'P1001', 'O', 'Dr. Thomas', 'H1'),  -- OP, no result yet
+    ('8', 'LB/3001', current_date, 'P1004', null, 'Dr. Menon', 'H1');  -- neither IP nor OP, no result yet
 insert into testresult (bmc_slno, bmc_cnt, tsc_pdcodesub, pd_code, lb_code, smc_slno, tsc_worklistno, tsd_colltime,
                         tsc_entered, tsc_checked, tsc_resulthide, tsc_printed) values
     ('1', '1', 'UC', 'MB', 'L1', 'S-101', 'W-11', now() - interval '10 minutes', 'N', 'N', 'N', 'N'),
@@ -46,7 +47,8 @@ insert into testresult (bmc_slno, bmc_cnt, tsc_pdcodesub, pd_code, lb_code, smc_
     ('4', '1', 'UC', 'MB', 'L1', 'S-104', 'W-14', now() - interval '20 minutes', 'Y', 'N', 'N', 'B'),
     ('5', '1', 'UC', 'MB', 'L1', 'S-105', 'W-15', now() - interval '20 minutes', 'Y', 'N', 'Y', 'N'),
     ('6', '1', 'UC', 'MB', 'L1', 'S-106', 'W-16', now() - interval '5 minutes', 'N', 'N', 'N', 'N'),
-    ('7', '1', 'UC', 'MB', 'L1', 'S-107', 'W-17', now() - interval '5 minutes', 'N', 'N', 'N', 'N');
+    ('7', '1', 'UC', 'MB', 'L1', 'S-107', 'W-17', now() - interval '5 minutes', 'N', 'N', 'N', 'N'),
+    ('8', '1', 'UC', 'MB', 'L1', 'S-108', 'W-18', now() - interval '5 minutes', 'N', 'N', 'N', 'N');
 insert into microscopy_result (bmc_slno, bmc_cnt, tsc_pdcodesub, mrc_labno, mrd_colldate, preliminary_date, mrd_receipt, sm_code,
                                mrc_site, clinical_detl, mrc_diagnosis, mrc_preliminary, mrc_report, mrc_opinion, mrc_done) values
     ('2', '1', 'BC', 'L-2001', current_date, date_trunc('minute', now()), current_date, 'SP2', 'Left arm', 'Fever for 3 days',

@@ -4,7 +4,7 @@ Imports Xunit
 ''' <summary>Each job of the microscopy result entry screen, then the rules and error paths it rests on.
 ''' Demo data (stubs/demo.sql): U1 has all four rights, U2 none, U3 may change the technician only, U4 is of
 ''' another lab; bill 1 has no result, 2 a saved one with antibiotics, 3 a verified one, 4 a blocked one,
-''' 5 a hidden one, 6 and 7 no result and are the only ones these tests save.</summary>
+''' 5 a hidden one, 6, 7 and 8 no result and are the only ones these tests save; 8 is neither IP nor OP.</summary>
 Public Class MicroscopyResultEntryTests
     Implements IClassFixture(Of Browser)
 
@@ -38,6 +38,10 @@ Public Class MicroscopyResultEntryTests
         Assert.True(b.Find("chkapproveresult").Displayed)
         Assert.True(b.Find("txtlabtech").Enabled)
         Assert.True(b.Find("btnPrint").Enabled)
+
+        b.Open("U1", "8", "UC")
+        Assert.Equal("LB/3001", b.Find("DivBillNo").Text)
+        Assert.Equal("", b.Find("DivpatType").Text)
     End Sub
 
     <Fact>
@@ -146,6 +150,12 @@ Public Class MicroscopyResultEntryTests
         Assert.Empty(b.Antibiotics())
         Assert.True(b.Find("chkapproveresult").Selected)
         Assert.False(b.Find("chkprovisionalresult").Selected)
+
+        b.Open("U1", "8", "UC")
+        b.Postback("btnSave")
+        Assert.Equal("Data saved successfully", b.Message())
+        b.Open("U1", "8", "UC")
+        Assert.Equal(Date.Today.ToString("dd/MM/yyyy hh:mm tt", Globalization.CultureInfo.InvariantCulture), b.Value("txtCdaterec"))
     End Sub
 
     <Fact>
