@@ -15,7 +15,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job1_OpensTheScreenWithTheBillTheResultAndTheRights()
+    Public Sub OpensTheScreenWithTheBillTheResultAndTheRights()
         b.Open("U1", "2", "BC", "&Ptype=VIP")
         Assert.Equal("P1002", b.Find("DivPatientNo").Text)
         Assert.Equal("Mrs. Lakshmi Nair", b.Find("DivPatientName").Text)
@@ -45,7 +45,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job2_WithoutASessionTheScreenSendsToSignInAndBack()
+    Public Sub WithoutASessionTheScreenSendsToSignInAndBack()
         b.Driver.Manage().Cookies.DeleteAllCookies()
         b.Driver.Navigate().GoToUrl(b.Site & "LabResult/MicroscopyResultEntry.aspx?BmcSlno=1&bmcCnt=1&Pdsubcode=UC")
         Assert.Contains("Login.aspx", b.Driver.Url)
@@ -56,7 +56,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job3_AddsAnAntibioticPickedFromTheLookup()
+    Public Sub AddsAnAntibioticPickedFromTheLookup()
         b.Open("U1", "1", "UC")
         b.Pick("txtantbioticsname", "genta", "Gentamicin")
         b.TypeInto("txtdoze", "80 mg")
@@ -66,7 +66,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job3_AddWarnsWithoutAPickedAntibioticOrForOneAlreadyAdded()
+    Public Sub AddWarnsWithoutAPickedAntibioticOrForOneAlreadyAdded()
         b.Open("U1", "2", "BC")
         b.Postback("imgAdd")
         Assert.Equal("Please select a valid antibiotic", b.Message())
@@ -81,7 +81,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job4_EditFillsTheEntryRowAndAddWritesTheRowBackInPlace()
+    Public Sub EditFillsTheEntryRowAndAddWritesTheRowBackInPlace()
         b.Open("U1", "2", "BC")
         b.Postback("RptItemDetails_ctl01_imgEdit_0")
         Assert.Equal("Ciprofloxacin", b.Value("txtantbioticsname"))
@@ -93,7 +93,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job5_DeleteHidesASavedRowDropsANewOneAndAllowsAddingTheSavedOneAgain()
+    Public Sub DeleteHidesASavedRowDropsANewOneAndAllowsAddingTheSavedOneAgain()
         b.Open("U1", "2", "BC")
         b.Postback("RptItemDetails_ctl01_imgDelete_0")
         Assert.Equal({"Ceftriaxone|1 g|7 days"}, b.Antibiotics())
@@ -108,7 +108,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job6_ClearEmptiesTheEntryRow()
+    Public Sub ClearEmptiesTheEntryRow()
         b.Open("U1", "1", "UC")
         b.Pick("txtantbioticsname", "amox", "Amoxicillin")
         b.TypeInto("txtdoze", "1 g")
@@ -119,7 +119,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job7_SavesTheResultAndReloadsItThenSavesChangesToIt()
+    Public Sub SavesTheResultAndReloadsItThenSavesChangesToIt()
         b.Open("U1", "6", "UC")
         b.TypeInto("txtlabno", "L-3001")
         b.Pick("txtspecname", "spu", "Sputum")
@@ -159,7 +159,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job7_SaveWarnsWithoutATechnicianForAVerifiedResultAndOnAFailure()
+    Public Sub SaveWarnsWithoutATechnicianForAVerifiedResultAndOnAFailure()
         b.Open("U2", "1", "UC")
         Assert.Equal("", b.Value("txtlabtech"))
         b.Postback("btnSave")
@@ -175,7 +175,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job8_PrintOpensThePreviewWithTheEnteredResultsOfTheTest()
+    Public Sub PrintOpensThePreviewWithTheEnteredResultsOfTheTest()
         b.Open("U1", "2", "BC")
         Dim preview As String = b.OpenedWindow("btnPrint")
         Assert.Contains("ResultPrintPreview.aspx?Page=ResultPrint", preview)
@@ -183,7 +183,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job8_PrintLeavesOutBlockedResultsAndShowsHiddenOnesToTheRightOnly()
+    Public Sub PrintLeavesOutBlockedResultsAndShowsHiddenOnesToTheRightOnly()
         b.Open("U1", "4", "UC")
         b.Postback("btnPrint")
         Assert.Equal("Sorry you have no permission to view hidden or blocked results", b.Message())
@@ -200,7 +200,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job9_ViewPreviousOpensThePreviewWithTheEnteredResultsOfTheBill()
+    Public Sub ViewPreviousOpensThePreviewWithTheEnteredResultsOfTheBill()
         b.Open("U1", "2", "BC")
         Dim preview As String = b.OpenedWindow("btnViewpreResult")
         Assert.Contains("ResultPrintPreview.aspx?Page=ResultPreview&PrintStat=N&Mode=P", preview)
@@ -208,7 +208,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job9_ViewPreviousFindsNoResultWithoutEnteredOrVisibleResults()
+    Public Sub ViewPreviousFindsNoResultWithoutEnteredOrVisibleResults()
         b.Open("U1", "1", "UC")
         b.Postback("btnViewpreResult")
         Assert.Equal("No result found", b.Message())
@@ -223,7 +223,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job10_CloseClosesTheWindow()
+    Public Sub CloseClosesTheWindow()
         b.Open("U1", "1", "UC")
         Dim screen As String = b.Driver.CurrentWindowHandle
         b.Driver.ExecuteScript("window.open(location.href, '_blank')")
@@ -236,7 +236,7 @@ Public Class MicroscopyResultEntryTests
     End Sub
 
     <Fact>
-    Public Sub Job11_LookupsFillTheirCodesAndPickersWriteTheFormatsTheServerReads()
+    Public Sub LookupsFillTheirCodesAndPickersWriteTheFormatsTheServerReads()
         b.Open("U1", "7", "UC")
         b.Pick("txtlabtech", "celine", "Celine Mathew")
         Assert.Equal("LT3", b.Value("hidlabtechcode"))
